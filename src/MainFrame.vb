@@ -125,7 +125,7 @@ Public Class MainFrame
         Rtn = AxSFCSEnv1.CheckSubFolder(Index)
         If Rtn <> 0 Then
             MsgBox("受信情報フォルダが存在しません。" & ControlChars.CrLf & _
-                   "nSTARFAX を１度起動することにより、" & ControlChars.CrLf & _
+                   "STARFAX を１度起動することにより、" & ControlChars.CrLf & _
                    "受信情報フォルダが作成されます。", _
                     MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, g_cstTITLE)
             Me.Close()
@@ -1187,7 +1187,7 @@ Public Class MainFrame
     '   Detail  :   バージョン情報
     ' ==================================================================================
     Private Sub AboutToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripButton.Click
-        AboutDlg.ShowDialog()
+        frmAbout.DefInstance.ShowDialog()
     End Sub
 
 #Region " ポップアップメニュー対応 "
@@ -1268,7 +1268,7 @@ Public Class MainFrame
     '   Detail  :   メニュー FAX情報表示 のバージョン情報
     ' ==================================================================================
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
-        AboutDlg.ShowDialog()
+        frmAbout.DefInstance.ShowDialog()
     End Sub
 
 #End Region

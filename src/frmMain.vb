@@ -110,7 +110,7 @@ Friend Class frmMain
 
         '受信情報フォルダが存在しない場合は終了する
         If (SFCSEnv1.CheckSubFolder(1) <> 0) Then
-            MsgBox("受信情報フォルダが存在しません。" & vbNewLine & "nSTARFAX を１度起動することにより、" & vbNewLine & "受信情報フォルダが作成されます。", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "FAX情報表示")
+            MsgBox("受信情報フォルダが存在しません。" & vbNewLine & "STARFAX を１度起動することにより、" & vbNewLine & "受信情報フォルダが作成されます。", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "FAX情報表示")
             Me.Close()
             End
         End If

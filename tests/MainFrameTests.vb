@@ -1,0 +1,170 @@
+Imports System.Reflection
+
+' MainFrame as the program starts it, against a temporary fax-server folder.
+<TestFixture>
+Public Class MainFrameTests
+
+    Private server As FaxServerFolder
+    Private frame As MainFrame
+
+    <SetUp>
+    Public Sub StartProgram()
+        server = New FaxServerFolder()
+        server.WriteLog("Que",
+            FaxServerFolder.Record("14=0", "36=1", "17=Q1", "0=山田商事", "1=Que\q1.tif", "8=A", "9=S", "10=R", "11=3", "12=S", "34=2", "35=N"),
+            FaxServerFolder.Record("14=E21", "17=Q2", "8=X", "9=Q", "10=Z", "11=C", "12=X", "34=N", "35=5"),
+            FaxServerFolder.Record("14=0", "36=0", "17=Q3"))
+        server.WriteLog("Send",
+            FaxServerFolder.Record("14=0", "17=S1", "5=2026/12/01", "8=N", "9=F", "10=M", "11=A", "12=D", "34=0"),
+            FaxServerFolder.Record("14=E1", "17=S2", "5=2026/12/03"),
+            FaxServerFolder.Record("14=0", "17=S3", "5=2026/12/02"))
+        server.WriteLog("Recv",
+            FaxServerFolder.Record("14=0", "17=R1", "8=2", "9=N", "10=H", "11=B", "12=E", "34=3", "35=1"),
+            FaxServerFolder.Record("14=9", "17=R2"))
+        frame = New MainFrame()
+        frame.Show()
+        Application.DoEvents()
+    End Sub
+
+    <TearDown>
+    Public Sub CloseProgram()
+        frame.Close()
+        frame.Dispose()
+        server.Dispose()
+    End Sub
+
+    Private Sub SelectNode(ByVal text As String)
+        Dim root As TreeNode = frame.TreeView.Nodes(0)
+        frame.TreeView.SelectedNode = If(text = root.Text, root, root.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = text))
+        Application.DoEvents()
+    End Sub
+
+    Private Function Column(ByVal n As Integer) As String()
+        Return frame.ListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(n).Text).ToArray()
+    End Function
+
+    Private Function Images() As Integer()
+        Return frame.ListView.Items.Cast(Of ListViewItem)().Select(Function(i) i.ImageIndex).ToArray()
+    End Function
+
+    <Test>
+    Public Sub StartLoadsTheLogsAndTheOverviewListsThem()
+        Assert.That(frame.AxSFCSLogQue1.GetRecCount(), [Is].EqualTo(3))
+        Assert.That(frame.AxSFCSLogSned1.GetRecCount(), [Is].EqualTo(3))
+        Assert.That(frame.AxSFCSLogRecv1.GetRecCount(), [Is].EqualTo(2))
+        SelectNode("ログ")
+        Assert.That(Column(0), [Is].EqualTo({"未送信", "送信", "受信"}))
+        Assert.That(frame.DelToolStripMenuItem.Enabled, [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub UnsentViewDecodesItsRecords()
+        SelectNode("未送信")
+        Assert.That(frame.ToolStripStatusLabel.Text, [Is].EqualTo("ログ件数: 3"))
+        Assert.That(frame.ListView.Columns.Count, [Is].EqualTo(34))
+        ' Status 1 gives image 6; otherwise result "0" gives 5 and any other result 4.
+        Assert.That(Images(), [Is].EqualTo({6, 4, 5}))
+        Assert.That(Column(0), [Is].EqualTo({"0", "E21", "0"}))
+        Assert.That(Column(5), [Is].EqualTo({"山田商事", "", ""}))
+        Assert.That(Column(7), [Is].EqualTo({"Que\q1.tif", "", ""}))
+        Assert.That(Column(9), [Is].EqualTo({"7200bps(V.17)", "", ""}))
+        Assert.That(Column(11), [Is].EqualTo({"スーパーファイン", "", ""}))
+        Assert.That(Column(12), [Is].EqualTo({"MR", "", ""}))
+        Assert.That(Column(13), [Is].EqualTo({"A3", "", ""}))
+        Assert.That(Column(14), [Is].EqualTo({"ECM", "", ""}))
+        Assert.That(Column(15), [Is].EqualTo({"回線３", "なし", ""}))
+        Assert.That(Column(16), [Is].EqualTo({"", "5", ""}))
+        Assert.That(Column(33), [Is].EqualTo({"Q1", "Q2", "Q3"}))
+        Assert.That(frame.DelToolStripMenuItem.Enabled, [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub SentViewDecodesItsRecords()
+        SelectNode("送信")
+        Assert.That(frame.ToolStripStatusLabel.Text, [Is].EqualTo("ログ件数: 3"))
+        Assert.That(Images(), [Is].EqualTo({3, 4, 3}))
+        Assert.That(Column(0), [Is].EqualTo({"0", "E1", "0"}))
+        Assert.That(Column(9)(0), [Is].EqualTo("33600bps"))
+        Assert.That(Column(11)(0), [Is].EqualTo("ファイン"))
+        Assert.That(Column(12)(0), [Is].EqualTo("MMR"))
+        Assert.That(Column(13)(0), [Is].EqualTo("A4"))
+        Assert.That(Column(14)(0), [Is].EqualTo("なし"))
+        Assert.That(Column(15)(0), [Is].EqualTo("回線１"))
+        Assert.That(Column(33), [Is].EqualTo({"S1", "S2", "S3"}))
+    End Sub
+
+    <Test>
+    Public Sub ReceivedViewDecodesItsRecords()
+        SelectNode("受信")
+        Assert.That(frame.ToolStripStatusLabel.Text, [Is].EqualTo("ログ件数: 2"))
+        Assert.That(Images(), [Is].EqualTo({3, 4}))
+        Assert.That(Column(0), [Is].EqualTo({"0", "9"}))
+        Assert.That(Column(9)(0), [Is].EqualTo("2400bps"))
+        Assert.That(Column(11)(0), [Is].EqualTo("ノーマル"))
+        Assert.That(Column(12)(0), [Is].EqualTo("MH"))
+        Assert.That(Column(13)(0), [Is].EqualTo("B4"))
+        Assert.That(Column(14)(0), [Is].EqualTo("ECM"))
+        Assert.That(Column(15)(0), [Is].EqualTo("回線４"))
+        Assert.That(Column(16)(0), [Is].EqualTo("1"))
+        Assert.That(Column(33), [Is].EqualTo({"R1", "R2"}))
+    End Sub
+
+    <Test>
+    Public Sub RefreshRereadsTheChangedLog()
+        SelectNode("受信")
+        server.WriteLog("Recv", FaxServerFolder.Record("14=0", "17=R7"))
+        frame.UpdateToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.That(frame.ToolStripStatusLabel.Text, [Is].EqualTo("ログ件数: 1"))
+        Assert.That(Column(33), [Is].EqualTo({"R7"}))
+    End Sub
+
+    <Test>
+    Public Sub DeleteAsksThenWritesTheSelectedJobIds()
+        SelectNode("未送信")
+        frame.ListView.Items(0).Selected = True
+        frame.ListView.Items(2).Selected = True
+
+        Dim asked As Form = WithDialog(Sub() frame.DelToolStripMenuItem.PerformClick(), Sub(d) Press(d, "Cancel"))
+        Assert.That(asked, [Is].Not.Null)
+        Assert.That(server.DeleteCommands("QueDel"), [Is].Empty)
+
+        WithDialog(Sub() frame.DelToolStripMenuItem.PerformClick(), Sub(d) Press(d, "OK"))
+        Assert.That(server.DeleteCommands("QueDel"), [Is].EqualTo({New String() {"Q1", "Q3"}}))
+        Assert.That(server.DeleteCommands("SendDel"), [Is].Empty)
+    End Sub
+
+    <Test>
+    Public Sub ColumnClickSortsDescendingThenAscending()
+        SelectNode("送信")
+        Dim click As MethodInfo = GetType(ListView).GetMethod("OnColumnClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+        click.Invoke(frame.ListView, {New ColumnClickEventArgs(1)})
+        Assert.That(Column(1), [Is].EqualTo({"2026/12/03", "2026/12/02", "2026/12/01"}))
+        click.Invoke(frame.ListView, {New ColumnClickEventArgs(1)})
+        Assert.That(Column(1), [Is].EqualTo({"2026/12/01", "2026/12/02", "2026/12/03"}))
+    End Sub
+
+    <Test>
+    Public Sub ToolBarAndStatusBarToggle()
+        frame.ToolBarToolStripMenuItem.PerformClick()
+        frame.StatusBarToolStripMenuItem.PerformClick()
+        Assert.That(frame.ToolStrip.Visible Or frame.ToolBarToolStripMenuItem.Checked, [Is].False)
+        Assert.That(frame.StatusStrip.Visible Or frame.StatusBarToolStripMenuItem.Checked, [Is].False)
+        frame.ToolBarToolStripMenuItem.PerformClick()
+        frame.StatusBarToolStripMenuItem.PerformClick()
+        Assert.That(frame.ToolStrip.Visible And frame.ToolBarToolStripMenuItem.Checked, [Is].True)
+        Assert.That(frame.StatusStrip.Visible And frame.StatusBarToolStripMenuItem.Checked, [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub AboutShowsTheVersion()
+        Dim version As String = Nothing
+        Dim about As Form = WithDialog(Sub() frame.AboutToolStripMenuItem.PerformClick(),
+                                       Sub(d)
+                                           version = d.Controls.OfType(Of Label)().First(Function(l) l.Name = "lblVersion").Text
+                                           d.Close()
+                                       End Sub)
+        Assert.That(about.Text, [Is].EqualTo("FAX情報表示のバージョン情報"))
+        Assert.That(version, [Is].EqualTo("1.00.2005.003"))
+    End Sub
+End Class
