@@ -157,6 +157,34 @@ Public Class MainFrameTests
     End Sub
 
     <Test>
+    Public Sub ViewerOpensTheSelectedRowsFile()
+        ' The server's viewer is replaced by a script that writes down its arguments.
+        Dim viewer As String = Path.Combine(server.Root, "SfCsVw.exe")
+        Dim arguments As String = Path.Combine(server.Root, "arguments")
+        File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" > """ & arguments & """" & vbLf)
+        Process.Start("chmod", "+x """ & viewer & """").WaitForExit()
+
+        ' Nothing opens with no row selected, nor on the overview.
+        SelectNode("未送信")
+        frame.ViewerToolStripMenuItem.PerformClick()
+        SelectNode("ログ")
+        frame.ListView.Items(0).Selected = True
+        frame.ViewerToolStripMenuItem.PerformClick()
+        Threading.Thread.Sleep(1000)
+        Assert.That(File.Exists(arguments), [Is].False)
+
+        SelectNode("未送信")
+        frame.ListView.Items(0).Selected = True
+        frame.ViewerToolStripMenuItem.PerformClick()
+        Dim waited As Integer = 0
+        Do Until File.Exists(arguments) OrElse waited > 10000
+            Threading.Thread.Sleep(100)
+            waited += 100
+        Loop
+        Assert.That(File.ReadAllLines(arguments), [Is].EqualTo({"/Tビューア", "Que\q1.tif"}))
+    End Sub
+
+    <Test>
     Public Sub AboutShowsTheVersion()
         Dim version As String = Nothing
         Dim about As Form = WithDialog(Sub() frame.AboutToolStripMenuItem.PerformClick(),
