@@ -1126,7 +1126,7 @@ Public Class MainFrame
                 MenuStrip1.ContextMenu.MenuItems.Add(New MenuItem("ビューア （&V）", New EventHandler(AddressOf Me.PopViwerToolStripMenuItem_Click)))
                 MenuStrip1.ContextMenu.MenuItems.Add(New MenuItem("削除 （&D）", New EventHandler(AddressOf Me.PopDelToolStripMenuItem_Click)))
                 ' コンテクストメニュー表示
-                MenuStrip1.ContextMenu.Show(Me, New Point(CursorPoint.x, CursorPoint.y))
+                MenuStrip1.ContextMenu.Show(ListView.Parent.Parent, New Point(CursorPoint.x, CursorPoint.y))
             End If
         End If
 

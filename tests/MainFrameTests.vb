@@ -184,6 +184,37 @@ Public Class MainFrameTests
         Assert.That(File.ReadAllLines(arguments), [Is].EqualTo({"/Tビューア", "Que\q1.tif"}))
     End Sub
 
+    ' Raises a mouse event on the list as a person's click would.
+    Private Sub Mouse(ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frame.ListView, {e})
+    End Sub
+
+    ' Right-clicks the list, and reads the items of the menu that shows, or Nothing.
+    Private Function RightClickMenu() As String()
+        Dim items As String() = Nothing
+        ' Mono's menu loop runs no form timer, but it does run what is invoked from another thread.
+        Dim reader As New Threading.Timer(
+            Sub() frame.BeginInvoke(Sub()
+                                        Dim menu As ContextMenu = frame.MenuStrip1.ContextMenu
+                                        items = menu.MenuItems.Cast(Of MenuItem)().Select(Function(m) m.Text).ToArray()
+                                        ' Show returns once the menu's window hides.
+                                        CType(GetType(Menu).GetField("Wnd", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(menu), Control).Hide()
+                                    End Sub), Nothing, 300, Threading.Timeout.Infinite)
+        Mouse("OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 10, 10, 0))
+        Mouse("OnClick", EventArgs.Empty)
+        Mouse("OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 10, 10, 0))
+        reader.Dispose()
+        Return items
+    End Function
+
+    <Test>
+    Public Sub RightClickOnALogRowShowsItsMenu()
+        SelectNode("ログ")
+        Assert.That(RightClickMenu(), [Is].Null)
+        SelectNode("送信")
+        Assert.That(RightClickMenu(), [Is].EqualTo({"ビューア （&V）", "削除 （&D）"}))
+    End Sub
+
     <Test>
     Public Sub AboutShowsTheVersion()
         Dim version As String = Nothing
