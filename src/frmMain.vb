@@ -1683,6 +1683,34 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Asks, in MainFrame's words, whether to delete the selected rows of the log that the
+    ''' selected tree node shows, and on OK asks the fax service to delete them. Cancel, the default
+    ''' button, does nothing; so does the overview.
+    ''' </summary>
+    Private Sub mnuActionDelete()
+        Dim Sts As MsgBoxResult
+
+        '未送信情報ファイル
+        If (tvTreeView.SelectedItem.Text = "未送信") Then
+            Sts = MsgBox("選択された 未送信情報 を削除してよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.OKCancel + MsgBoxStyle.DefaultButton2, "FAX情報表示")
+            If (Sts = MsgBoxResult.Ok) Then
+                DeleteQue()
+            End If
+            '送信情報ファイル
+        ElseIf (tvTreeView.SelectedItem.Text = "送信") Then
+            Sts = MsgBox("選択された 送信情報 を削除してよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.OKCancel + MsgBoxStyle.DefaultButton2, "FAX情報表示")
+            If (Sts = MsgBoxResult.Ok) Then
+                DeleteSend()
+            End If
+            '受信情報ファイル
+        ElseIf (tvTreeView.SelectedItem.Text = "受信") Then
+            Sts = MsgBox("選択された 受信情報 を削除してよろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.OKCancel + MsgBoxStyle.DefaultButton2, "FAX情報表示")
+            If (Sts = MsgBoxResult.Ok) Then
+                DeleteRecv()
+            End If
+        End If
+    End Sub
+    ''' <summary>
     ''' Asks the fax service to cancel the selected queued jobs rather than deleting anything
     ''' itself. The job ID of each selected row (the 34th column, SubItems(33)) is added to a
     ''' deletion request, and MakeDelMission is called once at the end. ResetDelInfo comes first so
