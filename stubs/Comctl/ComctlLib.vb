@@ -302,7 +302,8 @@ Namespace AxComctlLib
         ' A click on an item, between the button's press and its release.
         Protected Overrides Sub OnClick(ByVal e As EventArgs)
             MyBase.OnClick(e)
-            Dim item As ListViewItem = GetItemAt(PointToClient(MousePosition).X, PointToClient(MousePosition).Y)
+            Dim pointer As System.Drawing.Point = PointToClient(MousePosition)
+            Dim item As ListViewItem = GetItemAt(pointer.X, pointer.Y)
             If item IsNot Nothing Then RaiseEvent ItemClick(Me, New ListViewEvents_ItemClickEvent(New ComctlLib.ListItem(item)))
         End Sub
 
