@@ -208,11 +208,55 @@ Public Class MainFrameTests
     End Function
 
     <Test>
+    Public Sub DoubleClickOnAnOverviewRowOpensThatLog()
+        SelectNode("ログ")
+        Dim row As Rectangle = frame.ListView.Items(1).Bounds
+        Mouse("OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, row.X + 5, row.Y + row.Height \ 2, 0))
+        Application.DoEvents()
+        Assert.That(frame.TreeView.SelectedNode.Text, [Is].EqualTo("送信"))
+        Assert.That(Column(33), [Is].EqualTo({"S1", "S2", "S3"}))
+        Assert.That(frame.ToolStripStatusLabel.Text, [Is].EqualTo("ログ件数: 3"))
+    End Sub
+
+    <Test>
     Public Sub RightClickOnALogRowShowsItsMenu()
         SelectNode("ログ")
         Assert.That(RightClickMenu(), [Is].Null)
         SelectNode("送信")
         Assert.That(RightClickMenu(), [Is].EqualTo({"ビューア （&V）", "削除 （&D）"}))
+    End Sub
+
+    <Test>
+    Public Sub ExitClosesTheProgramAndReleasesTheLogs()
+        frame.ExitToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.That(frame.Visible, [Is].False)
+        Assert.That(Application.OpenForms.Cast(Of Form)().Contains(frame), [Is].False)
+        Assert.That(frame.AxSFCSLogQue1.GetRecCount(), [Is].EqualTo(0))
+        Assert.That(frame.AxSFCSLogSned1.GetRecCount(), [Is].EqualTo(0))
+        Assert.That(frame.AxSFCSLogRecv1.GetRecCount(), [Is].EqualTo(0))
+    End Sub
+
+    <Test>
+    Public Sub StartWithTheServiceDownWarnsAndGoesOn()
+        File.Delete(Path.Combine(server.Root, "Running"))
+        Dim started As New MainFrame()
+        Try
+            Dim warning As String = Nothing
+            WithDialog(Sub() started.Show(),
+                       Sub(d)
+                           ' Mono's message box draws its text itself, from this field.
+                           warning = CStr(d.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(d))
+                           Press(d, "OK")
+                       End Sub)
+            Assert.That(warning, Does.StartWith("STARFAX が動作していないので、"))
+            Assert.That(started.AxSFCSLogQue1.GetRecCount(), [Is].EqualTo(3))
+            Assert.That(started.AxSFCSLogSned1.GetRecCount(), [Is].EqualTo(3))
+            Assert.That(started.AxSFCSLogRecv1.GetRecCount(), [Is].EqualTo(2))
+        Finally
+            started.Close()
+            started.Dispose()
+        End Try
     End Sub
 
     <Test>
