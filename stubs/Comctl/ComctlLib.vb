@@ -4,6 +4,7 @@
 ' 1, SubItems(n) is column n + 1, and positions and widths are in twips (15 to a pixel), as the
 ' ActiveX takes them. See README.md.
 Imports System.ComponentModel
+Imports Microsoft.VisualBasic.Compatibility.VB6
 
 Namespace ComctlLib
 
@@ -122,7 +123,7 @@ Namespace ComctlLib
 
         ' Adds a column at the end; width is in twips.
         Public Function Add(Optional ByVal index As Object = Nothing, Optional ByVal key As Object = Nothing, Optional ByVal text As Object = Nothing, Optional ByVal width As Object = Nothing) As ColumnHeader
-            Return New ColumnHeader(view.Columns.Add(CStr(key), CStr(text), If(width Is Nothing, 60, CInt(width) \ AxComctlLib.AxListView.TwipsPerPixel)))
+            Return New ColumnHeader(view.Columns.Add(CStr(key), CStr(text), If(width Is Nothing, 60, CInt(width) \ TwipsPerPixel)))
         End Function
 
         Public Sub Clear()
@@ -174,8 +175,6 @@ Namespace AxComctlLib
     Public Class AxListView
         Inherits ListView
         Implements ISupportInitialize
-
-        Friend Const TwipsPerPixel As Integer = 15
 
         Public Event MouseDownEvent(ByVal sender As Object, ByVal e As ListViewEvents_MouseDownEvent)
         Public Event MouseUpEvent(ByVal sender As Object, ByVal e As ListViewEvents_MouseUpEvent)

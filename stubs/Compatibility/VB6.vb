@@ -5,7 +5,8 @@ Namespace Microsoft.VisualBasic.Compatibility
 
     Public Module VB6
 
-        Private Const TwipsPerPixel As Integer = 15
+        ' Also the scale of the list-view stand-in's twips (AxComctlLib.AxListView).
+        Friend Const TwipsPerPixel As Integer = 15
 
         Public Enum MouseButtonConstants
             LeftButton = 1
