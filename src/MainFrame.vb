@@ -207,6 +207,8 @@ Public Class MainFrame
         s_bPgmRun = True
 
         TreeView.ExpandAll()
+        ' The root is selected from the start, so the actions that read the selected node find it.
+        TreeView.SelectedNode = TreeView.Nodes(0)
     End Sub
 
     Private Sub MainFrame_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

@@ -52,7 +52,8 @@ Public Class MainFrameTests
         Assert.That(frame.AxSFCSLogQue1.GetRecCount(), [Is].EqualTo(3))
         Assert.That(frame.AxSFCSLogSned1.GetRecCount(), [Is].EqualTo(3))
         Assert.That(frame.AxSFCSLogRecv1.GetRecCount(), [Is].EqualTo(2))
-        SelectNode("ログ")
+        ' The start selects the root, so F5 before any click finds it and leaves the overview.
+        frame.UpdateToolStripMenuItem.PerformClick()
         Assert.That(Column(0), [Is].EqualTo({"未送信", "送信", "受信"}))
         Assert.That(frame.DelToolStripMenuItem.Enabled, [Is].False)
     End Sub
