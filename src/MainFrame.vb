@@ -228,6 +228,8 @@ Public Class MainFrame
         'カラムヘッダを設定する
         ListView.Columns.Clear()
         ListView.Columns.Add("名前", 200)
+        ' A log list's column sorter would compare columns that these rows lack.
+        ListView.ListViewItemSorter = Nothing
 
         ' Each child of the selected node becomes a row with image 2, the same image the tree uses
         ' for those nodes.

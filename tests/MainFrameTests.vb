@@ -143,6 +143,9 @@ Public Class MainFrameTests
         Assert.That(Column(1), [Is].EqualTo({"2026/12/03", "2026/12/02", "2026/12/01"}))
         click.Invoke(frame.ListView, {New ColumnClickEventArgs(1)})
         Assert.That(Column(1), [Is].EqualTo({"2026/12/01", "2026/12/02", "2026/12/03"}))
+        ' The overview's one-column rows are not sorted by the log's column.
+        SelectNode("ログ")
+        Assert.That(Column(0), [Is].EqualTo({"未送信", "送信", "受信"}))
     End Sub
 
     <Test>
