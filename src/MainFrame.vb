@@ -443,7 +443,7 @@ Public Class MainFrame
                 Select Case szWork
                     Case "A" : szWork = "A4"
                     Case "B" : szWork = "B4"
-                    Case 3 : szWork = "A3"
+                    Case "3" : szWork = "A3"
                     Case Else : szWork = ""
                 End Select
                 axItemStr.SetValue(szWork, 13)
@@ -684,7 +684,7 @@ Public Class MainFrame
                 Select Case szWork
                     Case "A" : szWork = "A4"
                     Case "B" : szWork = "B4"
-                    Case 3 : szWork = "A3"
+                    Case "3" : szWork = "A3"
                     Case Else : szWork = ""
                 End Select
                 axItemStr.SetValue(szWork, 13)
@@ -914,7 +914,7 @@ Public Class MainFrame
                 Select Case szWork
                     Case "A" : szWork = "A4"
                     Case "B" : szWork = "B4"
-                    Case 3 : szWork = "A3"
+                    Case "3" : szWork = "A3"
                     Case Else : szWork = ""
                 End Select
                 axItemStr.SetValue(szWork, 13)
