@@ -1059,8 +1059,8 @@ Public Class MainFrame
         myPoint.X = e.X
         myPoint.Y = e.Y
         hit = ListView.HitTest(myPoint)
-        ' コントロール上でクリックされたか
-        If Not hit Is Nothing Then
+        ' アイテム上でクリックされたか
+        If Not hit.Item Is Nothing Then
             ' On the root list the rows are the child node names. Double-clicking a row jumps to
             ' the node with the same text, while on a log list it opens the viewer.
             If TreeView.SelectedNode.Tag = TREE_SELECT_TYPE_LOG Then
