@@ -1673,9 +1673,11 @@ Friend Class frmMain
 
     ''' <summary>
     ''' Counterpart of the enabling in lvListView_ItemClick. Image 5 is the disabled look for
-    ''' toolbar button 3.
+    ''' toolbar button 3. The toolbar's right-click menu goes too, until a log row is clicked again.
     ''' </summary>
     Private Sub mnuActionDisable()
+        If Not tbToolBar.ContextMenu Is Nothing Then tbToolBar.ContextMenu.Dispose()
+        tbToolBar.ContextMenu = Nothing
         tbToolBar.Buttons.Item(3).Enabled = False
         tbToolBar.Buttons.Item(3).Image = 5
         mnuToolsビューア.Enabled = False
