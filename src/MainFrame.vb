@@ -1126,6 +1126,7 @@ Public Class MainFrame
                 E_x = GetCursorPos(CursorPoint)
                 E_y = ScreenToClient(ListView.Parent.Parent.Handle.ToInt32, CursorPoint)
                 ' コンテクストメニュー生成
+                If Not MenuStrip1.ContextMenu Is Nothing Then MenuStrip1.ContextMenu.Dispose()
                 MenuStrip1.ContextMenu = contextMenu1
                 MenuStrip1.ContextMenu.MenuItems.Add(New MenuItem("ビューア （&V）", New EventHandler(AddressOf Me.PopViwerToolStripMenuItem_Click)))
                 MenuStrip1.ContextMenu.MenuItems.Add(New MenuItem("削除 （&D）", New EventHandler(AddressOf Me.PopDelToolStripMenuItem_Click)))

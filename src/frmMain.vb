@@ -370,6 +370,7 @@ Friend Class frmMain
                 rc = GetCursorPos(curpos)
                 rc2 = ScreenToClient(tbToolBar.Handle.ToInt32(), curpos)
 
+                If Not tbToolBar.ContextMenu Is Nothing Then tbToolBar.ContextMenu.Dispose()
                 tbToolBar.ContextMenu = m
                 tbToolBar.ContextMenu.MenuItems.Add(New System.Windows.Forms.MenuItem("ビューア （&V）", New System.EventHandler(AddressOf mnuMouseDownビューア_Click)))
                 tbToolBar.ContextMenu.MenuItems.Add(New System.Windows.Forms.MenuItem("削除 （&D）", New System.EventHandler(AddressOf mnuMouseDown削除_Click)))
