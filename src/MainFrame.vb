@@ -6,12 +6,10 @@ Public Class MainFrame
 #Region " 定数定義 "
     Public Const g_cstTITLE As String = "FAX情報表示"
     ' ノードタイプ
+    ' These four constants must equal the Tag strings "0" to "3" on the designer's tree nodes.
+    ' Tag is compared against them after implicit conversion, and CShort(Tag) is used to pick the
+    ' log.
     Public Const TREE_SELECT_TYPE_LOG As Short = 0
-    ''' <summary>
-    ''' These constants and TREE_SELECT_TYPE_LOG must equal the Tag strings "0" to "3" on the
-    ''' designer's tree nodes. Tag is compared against them after implicit conversion, and
-    ''' CShort(Tag) is used to pick the log.
-    ''' </summary>
     Public Const TREE_SELECT_TYPE_SEND_BEFORE As Short = 1
     Public Const TREE_SELECT_TYPE_SEND_AFTER As Short = 2
     Public Const TREE_SELECT_TYPE_RECEIVE As Short = 3
@@ -25,12 +23,12 @@ Public Class MainFrame
     ' ==================================================================================
     '   Win32 API 宣言
     ' ==================================================================================
+    ''' <summary>
+    ''' Sequential layout with two Integer fields matches the Win32 POINT that GetCursorPos and
+    ''' ScreenToClient fill in.
+    ''' </summary>
     <StructLayout(LayoutKind.Sequential)> _
     Private Structure POINTAPI
-        ''' <summary>
-        ''' Sequential layout with two Integer fields matches the Win32 POINT that GetCursorPos and
-        ''' ScreenToClient fill in.
-        ''' </summary>
         Dim x As Integer
         Dim y As Integer
     End Structure
@@ -55,11 +53,11 @@ Public Class MainFrame
 #Region " 外部変数 "
     Public Class ListViewItemComparer
         Implements IComparer
+        Private col As Integer
         ''' <summary>
         ''' Only the two-argument constructor sets so. With the other constructors it stays 0, which
         ''' is SortOrder.None, and Compare takes the descending branch.
         ''' </summary>
-        Private col As Integer
         Private so As SortOrder
         Public Sub New()
             col = 0
