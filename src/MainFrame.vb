@@ -187,8 +187,8 @@ Public Class MainFrame
 
         ' A zero result is only a warning. Start-up continues, and delete commands are still
         ' written, but the message says nothing acts on them until STARFAX is running.
-        Index = AxSFCSEnv1.CheckServiceStatus()
-        If Index = 0 Then
+        Rtn = AxSFCSEnv1.CheckServiceStatus()
+        If Rtn = 0 Then
             MsgBox("STARFAX が動作していないので、" & ControlChars.CrLf & _
                    "各種削除命令ファイルを作成しても、実際に削除動作は行われません。", _
                    MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, g_cstTITLE)
@@ -1109,8 +1109,6 @@ Public Class MainFrame
     '   Detail  :   リストビュークリック処理
     ' ==================================================================================
     Private Sub ListView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView.Click
-        Dim E_x As Integer
-        Dim E_y As Integer
         Dim contextMenu1 As ContextMenu
         Dim CursorPoint As POINTAPI
 
@@ -1121,8 +1119,8 @@ Public Class MainFrame
                 contextMenu1 = New ContextMenu
                 ' GetCursorPos writes screen coordinates into CursorPoint. ScreenToClient then
                 ' converts them in place to the client area of ListView.Parent.Parent.
-                E_x = GetCursorPos(CursorPoint)
-                E_y = ScreenToClient(ListView.Parent.Parent.Handle.ToInt32, CursorPoint)
+                GetCursorPos(CursorPoint)
+                ScreenToClient(ListView.Parent.Parent.Handle.ToInt32, CursorPoint)
                 ' コンテクストメニュー生成
                 If Not MenuStrip1.ContextMenu Is Nothing Then MenuStrip1.ContextMenu.Dispose()
                 MenuStrip1.ContextMenu = contextMenu1
