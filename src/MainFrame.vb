@@ -1151,7 +1151,7 @@ Public Class MainFrame
                 s_bListViewSort = True
             End If
             ' ソート呼び出し
-            ListView.ListViewItemSorter = New ListViewItemComparer(e.Column, CInt(work))
+            ListView.ListViewItemSorter = New ListViewItemComparer(e.Column, work)
             ListView.Sort()
         End If
 
