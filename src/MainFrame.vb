@@ -1283,8 +1283,8 @@ Public Class MainFrame
     Private Sub mnuActionView()
         Dim Path As String
         Dim Work As String
-        Dim A_Fname As String
-        Dim B_Exec As String
+        Dim Fname As String
+        Dim Exec As String
 
         ' ログタイプ静的の場合処理抜け
         If TreeView.SelectedNode.Tag = TREE_SELECT_TYPE_LOG Then
@@ -1305,12 +1305,12 @@ Public Class MainFrame
             ' SubItems(7) is the ファイル名 column, filled from record field 1. Double quotes are
             ' removed so the name cannot close the quoted argument early. Only the first selected
             ' row is opened.
-            A_Fname = ListView.SelectedItems(0).SubItems(7).Text.Replace("""", "")
-            B_Exec = "\SfCsVw.exe"
+            Fname = ListView.SelectedItems(0).SubItems(7).Text.Replace("""", "")
+            Exec = "\SfCsVw.exe"
             Work = " /Tビューア "
             ' With Path "C:\SF" and file "a.tif", this builds: "C:\SF\SfCsVw.exe" /Tビューア "a.tif".
             ' Quoting both parts keeps paths that contain spaces as single arguments.
-            Work = """" & Path & B_Exec & Chr(34) & Work & Chr(34) & A_Fname & Chr(34)
+            Work = """" & Path & Exec & Chr(34) & Work & Chr(34) & Fname & Chr(34)
 
             Call Shell(Work, AppWinStyle.NormalFocus)
         End If
