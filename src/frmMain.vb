@@ -706,7 +706,6 @@ Friend Class frmMain
         ' for the row.
         Dim vs_Data As String = New String(Chr(0), vs_DataMax + 1) '文字データの設定値領域
         Dim vs_string As String
-        Dim tty2 As String
 
         ' Records are indexed from 0. The count is evaluated once when the loop starts.
         For i = 0 To SFCSLogQue1.GetRecCount() - 1
@@ -898,16 +897,16 @@ Friend Class frmMain
                 iRes = SFCSLogQue1.GetRecItemString(i, 34, vs_Data)
                 If (iRes = 0) Then
                     '回線指定
-                    tty2 = vs_Data
-                    If (tty2 = "N") Then
+                    vs_string = vs_Data
+                    If (vs_string = "N") Then
                         vs_Data = "なし"
-                    ElseIf (tty2 = "0") Then
+                    ElseIf (vs_string = "0") Then
                         vs_Data = "回線１"
-                    ElseIf (tty2 = "1") Then
+                    ElseIf (vs_string = "1") Then
                         vs_Data = "回線２"
-                    ElseIf (tty2 = "2") Then
+                    ElseIf (vs_string = "2") Then
                         vs_Data = "回線３"
-                    ElseIf (tty2 = "3") Then
+                    ElseIf (vs_string = "3") Then
                         vs_Data = "回線４"
                     Else
                         vs_Data = ""
@@ -919,8 +918,8 @@ Friend Class frmMain
                 iRes = SFCSLogQue1.GetRecItemString(i, 35, vs_Data)
                 If (iRes = 0) Then
                     '優先順位
-                    tty2 = vs_Data
-                    If (tty2 = "N") Then
+                    vs_string = vs_Data
+                    If (vs_string = "N") Then
                         vs_Data = ""
                     End If
                     .SubItems(16) = vs_Data
@@ -1042,7 +1041,6 @@ Friend Class frmMain
         Const vs_DataMax = 1024 '文字データの設定値領域
         Dim vs_Data As String = New String(Chr(0), vs_DataMax + 1) '文字データの設定値領域
         Dim vs_string As String
-        Dim tty2 As Object
 
         For i = 0 To SFCSLogSend1.GetRecCount() - 1
             With lvListView.ListItems.Add
@@ -1214,16 +1212,16 @@ Friend Class frmMain
                 iRes = SFCSLogSend1.GetRecItemString(i, 34, vs_Data)
                 If (iRes = 0) Then
                     '回線指定
-                    tty2 = vs_Data
-                    If (tty2 = "N") Then
+                    vs_string = vs_Data
+                    If (vs_string = "N") Then
                         vs_Data = "なし"
-                    ElseIf (tty2 = "0") Then
+                    ElseIf (vs_string = "0") Then
                         vs_Data = "回線１"
-                    ElseIf (tty2 = "1") Then
+                    ElseIf (vs_string = "1") Then
                         vs_Data = "回線２"
-                    ElseIf (tty2 = "2") Then
+                    ElseIf (vs_string = "2") Then
                         vs_Data = "回線３"
-                    ElseIf (tty2 = "3") Then
+                    ElseIf (vs_string = "3") Then
                         vs_Data = "回線４"
                     Else
                         vs_Data = ""
@@ -1234,8 +1232,8 @@ Friend Class frmMain
                 iRes = SFCSLogSend1.GetRecItemString(i, 35, vs_Data)
                 If (iRes = 0) Then
                     '優先順位
-                    tty2 = vs_Data
-                    If (tty2 = "N") Then
+                    vs_string = vs_Data
+                    If (vs_string = "N") Then
                         vs_Data = ""
                     End If
                     .SubItems(16) = vs_Data
@@ -1354,7 +1352,6 @@ Friend Class frmMain
         Const vs_DataMax = 1024 '文字データの設定値領域
         Dim vs_Data As String = New String(Chr(0), vs_DataMax + 1) '文字データの設定値領域
         Dim vs_string As String
-        Dim tty2 As Object
 
         For i = 0 To SFCSLogRecv1.GetRecCount() - 1
             With lvListView.ListItems.Add
@@ -1526,16 +1523,16 @@ Friend Class frmMain
                 iRes = SFCSLogRecv1.GetRecItemString(i, 34, vs_Data)
                 If (iRes = 0) Then
                     '回線指定
-                    tty2 = vs_Data
-                    If (tty2 = "N") Then
+                    vs_string = vs_Data
+                    If (vs_string = "N") Then
                         vs_Data = "なし"
-                    ElseIf (tty2 = "0") Then
+                    ElseIf (vs_string = "0") Then
                         vs_Data = "回線１"
-                    ElseIf (tty2 = "1") Then
+                    ElseIf (vs_string = "1") Then
                         vs_Data = "回線２"
-                    ElseIf (tty2 = "2") Then
+                    ElseIf (vs_string = "2") Then
                         vs_Data = "回線３"
-                    ElseIf (tty2 = "3") Then
+                    ElseIf (vs_string = "3") Then
                         vs_Data = "回線４"
                     Else
                         vs_Data = ""
@@ -1546,8 +1543,8 @@ Friend Class frmMain
                 iRes = SFCSLogRecv1.GetRecItemString(i, 35, vs_Data)
                 If (iRes = 0) Then
                     '優先順位
-                    tty2 = vs_Data
-                    If (tty2 = "N") Then
+                    vs_string = vs_Data
+                    If (vs_string = "N") Then
                         vs_Data = ""
                     End If
                     .SubItems(16) = vs_Data
